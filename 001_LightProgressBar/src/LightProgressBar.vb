@@ -271,10 +271,12 @@ Partial Public Class LightProgressBar
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
 
-        Dim rect As RectangleF = e.ClipRectangle
-        ' VB "/" divides as Double, so the fill width is fractional. With Value 30, Maximum 100
-        ' and a width of 159 it is 47.7. The Maximum setter rejects anything at or below 0, so
-        ' this division always has a non-zero divisor.
+        ' The fill is measured on the whole client area, not on e.ClipRectangle, so a repaint of
+        ' only part of the bar draws the same fill. VB "/" divides as Double, so the fill width
+        ' is fractional. With Value 30, Maximum 100 and a client width of 159 it is 47.7. The
+        ' Maximum setter rejects anything at or below 0, so this division always has a non-zero
+        ' divisor.
+        Dim rect As RectangleF = Me.ClientRectangle
         Dim progressWidth As Single = (Value / Maximum) * rect.Width
 
         ' A zero width leaves nothing to fill. Exiting here also keeps LinearGradientBrush from
