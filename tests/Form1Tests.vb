@@ -65,9 +65,14 @@ Public Class Form1Tests
     Public Sub ContinuousIncreaseFillsTheBar()
         Using form As New LightProgressBar_Test.Form1
             form.Show()
+            ' A close asked for while the bar fills waits for the click to end, then closes.
+            form.BeginInvoke(New MethodInvoker(AddressOf form.Close))
             Click(form, "btnSimulation")
+            Assert.False(form.IsDisposed)
             Assert.Equal(100, Bar(form).Value)
             Assert.Equal("100%", Bar(form).Controls("LblValue").Text)
+            Application.DoEvents()
+            Assert.True(form.IsDisposed)
         End Using
     End Sub
 

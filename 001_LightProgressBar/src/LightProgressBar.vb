@@ -285,12 +285,13 @@ Partial Public Class LightProgressBar
 
         Dim rectProgress As New RectangleF(rect.X, rect.Y, progressWidth, rect.Height)
 
+        ' Each branch repaints the caption label at once, without pumping other messages mid-paint.
         Select Case _StyleMode
             Case StyleModeEnum.Solid
                 ' Solid mode fills with GradientColor1 alone.
                 Dim brushFill As New SolidBrush(_GradientColor1)
                 e.Graphics.FillRectangle(brushFill, rectProgress)
-                Application.DoEvents()
+                LblValue.Update()
                 brushFill.Dispose()
                 rectProgress = Nothing
             Case StyleModeEnum.Gradient
@@ -301,7 +302,7 @@ Partial Public Class LightProgressBar
                                                 , _GradientDirection)
 
                 e.Graphics.FillRectangle(objBrush, rectProgress)
-                Application.DoEvents()
+                LblValue.Update()
                 objBrush.Dispose()
                 rectProgress = Nothing
         End Select
