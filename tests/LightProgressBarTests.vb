@@ -23,6 +23,9 @@ Public Class LightProgressBarTests
             Assert.Equal(100, bar.Maximum)
             bar.Maximum = 60
             Assert.Equal("50%", Caption(bar).Text)
+            bar.Maximum = 20
+            Assert.Equal(20, bar.Value)
+            Assert.Equal("100%", Caption(bar).Text)
         End Using
     End Sub
 

@@ -129,6 +129,8 @@ Partial Public Class LightProgressBar
             End If
 
             _Maximum = Value
+            ' A Value above the new Maximum is brought down to it, as Value itself refuses to pass it.
+            If _Value > _Maximum Then _Value = _Maximum
             SetCaption()
             SetLblValueInMiddle()
             Me.Refresh()
