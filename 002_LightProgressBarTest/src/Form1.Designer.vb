@@ -32,7 +32,7 @@ Partial Class Form1
         '
         Me.LProgressBar1.BackColorCaption = System.Drawing.SystemColors.Control
         Me.LProgressBar1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.LProgressBar1.CaptionMode = CType(1, LightProgressBar.LightProgressBar.CaptionModeEnum)
+        Me.LProgressBar1.CaptionMode = LightProgressBar.LightProgressBar.CaptionModeEnum.Percent
         Me.LProgressBar1.CaptionVisible = True
         Me.LProgressBar1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
         Me.LProgressBar1.GradientColor1 = System.Drawing.Color.Chartreuse
@@ -44,7 +44,7 @@ Partial Class Form1
         Me.LProgressBar1.Name = "LProgressBar1"
         Me.LProgressBar1.Size = New System.Drawing.Size(159, 24)
         Me.LProgressBar1.Stepping = 20
-        Me.LProgressBar1.StyleMode = CType(1, LightProgressBar.LightProgressBar.StyleModeEnum)
+        Me.LProgressBar1.StyleMode = LightProgressBar.LightProgressBar.StyleModeEnum.Gradient
         Me.LProgressBar1.TabIndex = 0
         Me.LProgressBar1.Value = 0
         '
