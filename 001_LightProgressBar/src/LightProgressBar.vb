@@ -370,7 +370,7 @@ Partial Public Class LightProgressBar
 
 #End Region
 
-#Region "SetValueOfLblValueInMiddle"
+#Region "SetLblValueInMiddle"
     ''' <summary>
     ''' Ορίζει το LblValue στην μέση της μπάρας
     ''' </summary>
