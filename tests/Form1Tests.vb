@@ -1,4 +1,4 @@
-' Jobs 1-6: Form1 shown as the program shows it, its controls found by name and its buttons clicked.
+' Form1 shown as the program shows it, its controls found by name and its buttons clicked.
 Public Class Form1Tests
 
     Private Shared Function Bar(ByVal form As Form) As LightProgressBar.LightProgressBar

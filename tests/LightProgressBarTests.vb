@@ -1,4 +1,4 @@
-' Jobs 8-12: the control's rules, fill, caption and About.
+' The control's rules, fill, caption and About.
 Public Class LightProgressBarTests
 
     Private Shared Function Caption(ByVal bar As LightProgressBar.LightProgressBar) As Label
